@@ -80,6 +80,7 @@ Public Class Consulta
 
     Sub cargaListNombresSeleccion(ByVal dato As String)
         lvSeleccion.Items.Clear()
+        ReDim arregloPersonas(0)
         For i As Integer = 0 To tabla.Rows.Count - 1
             Dim name As String = tabla.Rows(i)("nombres")
             ' A local declared inside a VB loop without an initializer keeps its value between
@@ -109,7 +110,7 @@ Public Class Consulta
     End Sub
 
     Private Sub txtPaterno_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPaterno.TextChanged
-        If lvSeleccion.Items.Count = 0 Then
+        If arregloPersonas(0) Is Nothing Then
             ' Only a single character triggers the message. Clearing the box raises TextChanged
             ' again with length 0, which skips the message and just returns focus.
             If txtPaterno.Text.Trim.Length = 1 Then

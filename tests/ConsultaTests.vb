@@ -101,6 +101,11 @@ Public Class ConsultaTests
         Assert.Equal({"9002|ANA QXJ|RUIZ|DIAZ"}, Filas("lvSeleccion"))
         Control("txtPaterno").Text = "LOPEZ"
         Assert.Equal({"9001|QXJ ANA|LOPEZ|PEREZ"}, Filas("lvSeleccion"))
+        ' A surname that matches nobody empties the list; shortening it widens the filter again.
+        Control("txtPaterno").Text = "LOPEZX"
+        Assert.Empty(Filas("lvSeleccion"))
+        Assert.Empty(Mensajes(Sub() Control("txtPaterno").Text = "LOPE"))
+        Assert.Equal({"9001|QXJ ANA|LOPEZ|PEREZ"}, Filas("lvSeleccion"))
     End Sub
 
     <Fact>
@@ -108,6 +113,10 @@ Public Class ConsultaTests
         form.Show()
         Assert.Equal({"Primero teclee un nombre"}, Mensajes(Sub() Control("txtPaterno").Text = "L"))
         Assert.Equal("", Control("txtPaterno").Text)
+        ' A name search that finds nobody counts as no search.
+        Control("txtNombres").Text = "QXJ"
+        Control("txtNombres").Text = "QXJZZ"
+        Assert.Equal({"Primero teclee un nombre"}, Mensajes(Sub() Control("txtPaterno").Text = "L"))
     End Sub
 
     <Theory>
