@@ -13,22 +13,16 @@ Namespace objetos
             _materno = pmaterno
         End Sub
 
-        Public Property paterno() As String
+        Public ReadOnly Property paterno() As String
             Get
                 Return _paterno
             End Get
-            Set(ByVal Value As String)
-                _paterno = Value
-            End Set
         End Property
 
-        Public Property materno() As String
+        Public ReadOnly Property materno() As String
             Get
                 Return _materno
             End Get
-            Set(ByVal Value As String)
-                _materno = Value
-            End Set
         End Property
     End Class
 End Namespace
