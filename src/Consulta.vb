@@ -5,7 +5,7 @@ Public Class Consulta
     Dim tablaSeleccion As New DataTable
     Dim tablaHistorial As New DataTable
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Consulta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' One connection is opened here and kept for the life of the form. Every later query uses
         ' it.
         If conexion.State = ConnectionState.Closed Then
@@ -195,7 +195,7 @@ Public Class Consulta
 
     End Sub
 
-    Private Sub ListView1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvMaterias.SelectedIndexChanged
+    Private Sub lvMaterias_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvMaterias.SelectedIndexChanged
 
     End Sub
 
