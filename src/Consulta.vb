@@ -90,8 +90,7 @@ Public Class Consulta
             ' The match is case-sensitive against the uppercased input, so only names stored in
             ' capitals are found.
             If name.IndexOf(dato) >= 0 Then 'si encuentra coincidencia 
-                Dim persona As New Personas(tabla.Rows(i)("id"), tabla.Rows(i)("nombres"), tabla.Rows(i)("paterno"), tabla.Rows(i)("materno"))
-                arregloPersonas(idx) = persona
+                arregloPersonas(idx) = New Personas(tabla.Rows(i)("id"), tabla.Rows(i)("nombres"), tabla.Rows(i)("paterno"), tabla.Rows(i)("materno"))
                 idx += 1
                 ReDim Preserve arregloPersonas(idx)
 
@@ -129,7 +128,7 @@ Public Class Consulta
             If arregloPersonas(i).paterno.IndexOf(dato) >= 0 Then
                 'buscando paterno 
                 With lvSeleccion
-                    .Items.Add(CStr(arregloPersonas(i).id))
+                    .Items.Add(arregloPersonas(i).id)
                     With .Items(.Items.Count - 1).SubItems
                         .Add(arregloPersonas(i).nombres)
                         .Add(arregloPersonas(i).paterno)
